@@ -1,0 +1,5 @@
+Namespace ASP
+Public Class uicomponents_alerts_ascx
+    Inherits Global.UIComponents_Alerts
+End Class
+End Namespace

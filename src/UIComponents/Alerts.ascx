@@ -1,0 +1,1 @@
+<%@ Control Language="vb" AutoEventWireup="false" CodeBehind="Alerts.ascx.vb" Inherits="UIComponents_Alerts" %>

@@ -1,0 +1,5 @@
+Public Partial Class UIComponents_Alerts
+    Inherits System.Web.UI.UserControl
+
+    Public Property CurrentModule As String
+End Class
