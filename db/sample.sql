@@ -1,10 +1,12 @@
 -- Sample data: one central hospital with two clinics, so that a new user can sign in and see a filled page.
--- Users: admin / admin (rights, menus and clinic selection at both clinics), clerk / clerk (no rights, no menu).
+-- Users: admin / admin (rights, menus and clinic selection at the main and east clinics, no rights at the west one),
+-- clerk / clerk (no rights, no menu, no clinic selection).
 INSERT INTO hospital VALUES ('H01', 'City Hospital', '12 Main Road', 'Green Park', 'Springfield', '', true, 'TokenBased');
 
 INSERT INTO multi_hospital VALUES
     ('H01', 'City Hospital Main Clinic', '12 Main Road', 'Green Park', 'Springfield', NULL, 'Y'),
-    ('H02', 'City Hospital East Clinic', '4 Lake View', NULL, 'Springfield', NULL, 'Y');
+    ('H02', 'City Hospital East Clinic', '4 Lake View', NULL, 'Springfield', NULL, 'Y'),
+    ('H03', 'City Hospital West Clinic', '9 Hill Street', NULL, 'Springfield', NULL, 'Y');
 
 INSERT INTO department VALUES ('D1', 'General Medicine'), ('D2', 'Paediatrics'), ('D3', 'Orthopaedics');
 INSERT INTO speciality VALUES ('S1', 'Physician', 'Y'), ('S2', 'Paediatrician', 'Y'), ('S3', 'Orthopaedic Surgeon', 'Y');
@@ -23,8 +25,9 @@ INSERT INTO menu VALUES
     (1, 1, 'Appointments', 'Appointment Entry', 'AppointmentView.aspx?S=DAY', 0, 'WP', 'APPOINTMENT_ENTRY', 'E', 'MM'),
     (2, 1, 'Appointments', 'Visit Entry', 'VisitEntry.aspx', 0, 'WP', 'VISIT_ENTRY', 'E', 'MM'),
     (3, 2, 'Reports', 'Daily Appointments', '../DynReport/DynReportForm.aspx', 7, 'WP', 'DAILY_APPOINTMENTS', 'R', 'MM'),
-    (4, 9, 'Permissions', 'Allow Clinic Selection', NULL, 0, 'WP', 'ALLOW_CLINIC_SELECTION', 'E', 'PM');
-INSERT INTO group_menu VALUES ('G1', 'H01', 1), ('G1', 'H01', 2), ('G1', 'H01', 3), ('G1', 'H01', 4), ('G1', 'H02', 1), ('G1', 'H02', 4);
+    (4, 9, 'Permissions', 'Allow Clinic Selection', NULL, 0, 'WP', 'ALLOW_CLINIC_SELECTION', 'E', 'PM'),
+    (5, 9, 'Permissions', 'Allow Token Change', NULL, 0, 'WP', 'ALLOW_TOKEN_CHANGE', 'E', 'PM');
+INSERT INTO group_menu VALUES ('G1', 'H01', 1), ('G1', 'H01', 2), ('G1', 'H01', 3), ('G1', 'H01', 4), ('G1', 'H02', 1), ('G1', 'H02', 4), ('G2', 'H01', 5);
 
 INSERT INTO user_rights VALUES
     ('U1', 'WP', 'APPOINTMENT ENTRY', 'H01', true, true, true),

@@ -483,7 +483,7 @@ Public Partial Class AppointmentView
             Dim rcpt As ReceiptDTO
             For cnt = 0 To dtbl.Rows.Count - 1
                 rcpt = New ReceiptDTO
-                rcpt.Rpc_Code = IIf(IsDBNull(dtbl.Rows(0)("Rpc_Code")), "", dtbl.Rows(0)("Rpc_Code"))
+                rcpt.Rpc_Code = IIf(IsDBNull(dtbl.Rows(cnt)("Rpc_Code")), "", dtbl.Rows(cnt)("Rpc_Code"))
                 rcpCol.Add(rcpt)
             Next
 
