@@ -20,6 +20,7 @@ Public Class AppointmentPageTests
         Assert.Contains(">City Hospital Main Clinic</h1>", page)
         Assert.Contains(">12 Main Road, Green Park, Springfield</h2>", page)
         Assert.Contains("var HoCode = 'H01';", page)
+        Assert.DoesNotMatch("<select name=""cmbClinic""[^>]* disabled=", page)
         Assert.Matches("<select name=""cmbClinic""[^>]*>\s*<option selected=""selected"" value=""H01"">City Hospital Main Clinic</option>\s*<option value=""H02"">", page)
         Assert.Contains("<option value=""D3"">Orthopaedics</option>", page)
         Assert.Contains("<option value=""S2"">Paediatrician</option>", page)
@@ -32,6 +33,13 @@ Public Class AppointmentPageTests
         Assert.Contains("id=""txtAppMode"" type=""hidden"" value=""TokenBased""", page)
         Assert.Contains("<span id=""lblUserName"">Admin</span>", page)
         Assert.Contains("Front Office Manager</span>", page)
+    End Sub
+
+    <Fact>
+    Public Sub PageOpenedFromOPRegistrationHidesItsHeader()
+        Dim page As String = Site.SignedIn("admin").Get("AppointmentView.aspx?S=DAY&From=OPRegistration").Content.ReadAsStringAsync().Result
+        Assert.Contains("$('#imgApp,#TopDiv,#DivUserInfo').hide();", page)
+        Assert.Contains("AdjustDocDivHeight();", page)
     End Sub
 
     <Fact>
