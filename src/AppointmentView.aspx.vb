@@ -113,7 +113,7 @@ Public Partial Class AppointmentView
                 strMenuUrl = strMenuUrl & "&Submenuid=" & dr("MenuGroupId")
                 strMenuUrl = strMenuUrl & "&Module=" & dr("Module")
                 If (Len(Request("Cmodule")) > 0) Then
-                    strMenuUrl = strMenuUrl & "&CModule=" & Request("Cmodule")
+                    strMenuUrl = strMenuUrl & "&CModule=" & HttpUtility.UrlEncode(Request("Cmodule"))
                 End If
 
                 strMenu.AppendLine("<div id='" & dr("MenuId") & "' data-url='" & strMenuUrl & "' class='SMenu " & IIf(strMenuUrl.ToLower().IndexOf("exturl") > 0, "ExtUrl", "") & "'>" & dr("MenuName") & "</div>")
@@ -122,6 +122,7 @@ Public Partial Class AppointmentView
             Next
             If intCurrentGroup > 0 Then
                 strMenu.AppendLine("</article>")
+                strMenu.AppendLine("</div>")
             End If
             If dtbl.Rows.Count > 0 Then
                 menuContainer.InnerHtml = strMenu.ToString
@@ -353,7 +354,7 @@ Public Partial Class AppointmentView
 
         LoadDoctors()
         cmbSpeciality.Focus()
-        RunScript(" SetScreen('" & txtScreenView.Value & "','" & txtSelectedDate.Value & "');")
+        RunScript(" SetScreen('" & HttpUtility.JavaScriptStringEncode(txtScreenView.Value) & "','" & HttpUtility.JavaScriptStringEncode(txtSelectedDate.Value) & "');")
     End Sub
     Protected Sub cmbDepartment_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbDepartment.SelectedIndexChanged
         Dim objCriteria As New Criteria
@@ -364,7 +365,7 @@ Public Partial Class AppointmentView
         LoadDoctors()
 
         cmbDepartment.Focus()
-        RunScript(" SetScreen('" & txtScreenView.Value & "','" & txtSelectedDate.Value & "');")
+        RunScript(" SetScreen('" & HttpUtility.JavaScriptStringEncode(txtScreenView.Value) & "','" & HttpUtility.JavaScriptStringEncode(txtSelectedDate.Value) & "');")
     End Sub
     Private Sub RunScript(ByVal Script As String)
         ScriptManager.RegisterClientScriptBlock(Me, Me.GetType, "Message", Script, True)

@@ -36,6 +36,12 @@ Public Class AppointmentPageTests
     End Sub
 
     <Fact>
+    Public Sub MenuLinksCarryTheCallingModule()
+        Dim page As String = Site.SignedIn("admin").Get("AppointmentView.aspx?S=DAY&Cmodule=Patient's Module").Content.ReadAsStringAsync().Result
+        Assert.Contains("data-url='DynReport/DynReportForm.aspx?Nsubmenuid=3&Code=7&Submenuid=2&Module=WP&CModule=Patient%27s+Module' class='SMenu '>Daily Appointments</div>", page)
+    End Sub
+
+    <Fact>
     Public Sub PageOpenedFromOPRegistrationHidesItsHeader()
         Dim page As String = Site.SignedIn("admin").Get("AppointmentView.aspx?S=DAY&From=OPRegistration").Content.ReadAsStringAsync().Result
         Assert.Contains("$('#imgApp,#TopDiv,#DivUserInfo').hide();", page)

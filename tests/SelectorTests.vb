@@ -10,6 +10,13 @@ Public Class SelectorTests
     End Sub
 
     <Fact>
+    Public Sub ScreenViewIsKeptAsTextInTheScript()
+        Dim site As Site = Site.SignedIn("admin")
+        Dim page As String = site.Get("AppointmentView.aspx?S=Doctor's Day").Content.ReadAsStringAsync().Result
+        Assert.Contains("SetScreen('Doctor\u0027s Day','');", site.PostBack(page, "cmbSpeciality", "S2"))
+    End Sub
+
+    <Fact>
     Public Sub SpecialityListsItsDoctorsThatTakeAppointments()
         Dim site As Site = Site.SignedIn("admin")
         Dim page As String = site.PostBack(site.GetPage(), "cmbSpeciality", "S2")
