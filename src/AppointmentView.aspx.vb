@@ -31,8 +31,7 @@ Public Partial Class AppointmentView
             Dim menudt As DataTable = (New MenuBLL).GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "WP", "E", "PM")
             If menudt.Rows.Count > 0 Then
                 Dim Specrows = menudt.Select("[CMENU_UNIQUEID]='ALLOW_CLINIC_SELECTION'")
-                Dim cntval As Integer = Specrows.Count
-                If cntval > 0 Then
+                If Specrows.Count > 0 Then
                     cmbClinic.Enabled = True
                 Else
                     cmbClinic.Enabled = False
@@ -141,7 +140,6 @@ Public Partial Class AppointmentView
 
     Private Sub FillCombo()
         Dim objCriteria As Criteria
-        Dim objDocBll As New DoctorBLL
         Dim hbll As New HospitalBLL
         Dim objHosDto As New HospitalDto
         Dim objMHosBLL As New MultiHospitalBLL
@@ -268,9 +266,6 @@ Public Partial Class AppointmentView
     Sub LoadDoctors()
         Dim objCriteria As New Criteria
         Dim objDocBll As New DoctorBLL
-        Dim hbll As New HospitalBLL
-        Dim objHosDto As New HospitalDto
-        Dim objMHosBLL As New MultiHospitalBLL
 
         Dim objGen As New GenFunction
         Try
@@ -348,20 +343,11 @@ Public Partial Class AppointmentView
         End Try
     End Sub
     Protected Sub cmbSpeciality_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbSpeciality.SelectedIndexChanged
-        Dim objCriteria As New Criteria
-        Dim objDTO As New DoctorDto
-        Dim objBLL As New DoctorBLL
-
         LoadDoctors()
         cmbSpeciality.Focus()
         RunScript(" SetScreen('" & HttpUtility.JavaScriptStringEncode(txtScreenView.Value) & "','" & HttpUtility.JavaScriptStringEncode(txtSelectedDate.Value) & "');")
     End Sub
     Protected Sub cmbDepartment_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbDepartment.SelectedIndexChanged
-        Dim objCriteria As New Criteria
-        Dim objDTO As New DoctorDto
-        Dim objBLL As New DoctorBLL
-        Dim objDocBLL As New SpecialityBLL
-
         LoadDoctors()
 
         cmbDepartment.Focus()
