@@ -386,9 +386,9 @@ Public Partial Class AppointmentView
         Dim objGen As New GenFunction
         Try
             Dim paybll As New OPAdvanceBLL
-            Dim dsAuth As New DataTable
-            dsAuth = paybll.GetDiscountAuthority(usercode)
-            ddlAuthority.DataSource = dsAuth
+            Dim dtAuth As New DataTable
+            dtAuth = paybll.GetDiscountAuthority(usercode)
+            ddlAuthority.DataSource = dtAuth
 
             ddlAuthority.DataTextField = "DAC_DESC"
             ddlAuthority.DataValueField = "DA_CODE"
@@ -449,19 +449,19 @@ Public Partial Class AppointmentView
                 Return strReturn
             End If
 
-            Dim uhid As String = objRegBll.GetOPDayCloseStatus(rcp.Rpc_SlNo, HttpContext.Current.Session("UserCode"), rcp.Rpd_Date)
-            If uhid > 0 Then
+            Dim status As String = objRegBll.GetOPDayCloseStatus(rcp.Rpc_SlNo, HttpContext.Current.Session("UserCode"), rcp.Rpd_Date)
+            If status > 0 Then
                 strReturn = "Cancellation not possible. Day close is done"
                 Return strReturn
 
             End If
-            uhid = objRegBll.GetCrossConsultation(rcp.Vsc_SlNo)
-            If (uhid <> "N") Then
+            status = objRegBll.GetCrossConsultation(rcp.Vsc_SlNo)
+            If (status <> "N") Then
                 strReturn = "Visit cannot cancel."
                 Return strReturn
             End If
-            uhid = objRegBll.GetTransDoctorDetails(rcp.Vsc_SlNo)
-            If (uhid <> "N") Then
+            status = objRegBll.GetTransDoctorDetails(rcp.Vsc_SlNo)
+            If (status <> "N") Then
                 strReturn = "Visit cannot cancel."
                 Return strReturn
             End If
@@ -522,9 +522,9 @@ Public Partial Class AppointmentView
         Try
             Dim ts As Integer = 0
             Dim te As Integer = 0
-            Dim tokn As Integer = 0
-            tokn = Val(data("token"))
-            ts = tokn
+            Dim token As Integer = 0
+            token = Val(data("token"))
+            ts = token
             Dim dtCheck, dtCheckDup As DataTable
             dtCheckDup = New DataTable
 
@@ -535,17 +535,17 @@ Public Partial Class AppointmentView
             Dim apptdate As Date
             objGen.ConvertToDate(data("docdate"), apptdate, "dd/MM/yyyy")
 
-            dtCheck = objVisitBLL.CheckTokenBlock(apptdate, data("docode"), data("sessioncode"), tokn, "", data("mhcode"), False)
+            dtCheck = objVisitBLL.CheckTokenBlock(apptdate, data("docode"), data("sessioncode"), token, "", data("mhcode"), False)
             While (dtCheck.Rows(0)("TokenStatus").ToString = "Y")
-                tokn = tokn + 1
-                dtCheck = objVisitBLL.CheckTokenBlock(apptdate, data("docode"), data("sessioncode"), tokn, "", data("mhcode"), False)
+                token = token + 1
+                dtCheck = objVisitBLL.CheckTokenBlock(apptdate, data("docode"), data("sessioncode"), token, "", data("mhcode"), False)
             End While
-            dtCheckDup = objRegBLL.CheckTokenDuplicate(apptdate, data("docode"), data("sessioncode"), tokn, data("ptno"), data("mhcode"))
+            dtCheckDup = objRegBLL.CheckTokenDuplicate(apptdate, data("docode"), data("sessioncode"), token, data("ptno"), data("mhcode"))
             While (dtCheckDup.Rows(0)("TokenStatus").ToString = "Y")
-                tokn = tokn + 1
-                dtCheckDup = objRegBLL.CheckTokenDuplicate(apptdate, data("docode"), data("sessioncode"), tokn, data("ptno"), data("mhcode"))
+                token = token + 1
+                dtCheckDup = objRegBLL.CheckTokenDuplicate(apptdate, data("docode"), data("sessioncode"), token, data("ptno"), data("mhcode"))
             End While
-            te = tokn
+            te = token
             If ts = te Then
                 Dim bkslno As Long = 0
                 Dim visitslno As String = ""
@@ -555,7 +555,7 @@ Public Partial Class AppointmentView
                 Catch ex As Exception
                     visitslno = ""
                 End Try
-                If objappBLL.SaveChangeToken(apptdate, data("docode"), data("sessioncode"), tokn, data("ptno"), data("mhcode"), visitslno, bkslno, Val(data("curtoken"))) = True Then
+                If objappBLL.SaveChangeToken(apptdate, data("docode"), data("sessioncode"), token, data("ptno"), data("mhcode"), visitslno, bkslno, Val(data("curtoken"))) = True Then
                     Return "Y"
                 Else
                     Return "N"
