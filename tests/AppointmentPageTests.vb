@@ -1,6 +1,6 @@
 Imports System.Net
 
-' Jobs 0 and 1: signing in and opening the page, and the rules that the page's first render rests on.
+' Signing in and opening the page, and the rules that the page's first render rests on.
 Public Class AppointmentPageTests
     <Fact>
     Public Sub OnlyASignedInUserGetsThePage()

@@ -1,4 +1,4 @@
-' Job 6: cancelling an appointment's visit, and each refusal that CancelVisit can give.
+' Cancelling an appointment's visit, and each refusal that CancelVisit can give.
 Public Class CancelVisitTests
     <Fact>
     Public Sub CancelsEveryReceiptRowTheVisitAndLogsIt()

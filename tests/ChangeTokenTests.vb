@@ -1,4 +1,4 @@
-' Job 7: moving an appointment, and its visit, to another token.
+' Moving an appointment, and its visit, to another token.
 Public Class ChangeTokenTests
     Private Shared Function ChangeToken(n As Integer, token As Integer, curToken As Integer) As String
         Return Site.SignedIn("admin").CallMethod("ChangeToken", New Dictionary(Of String, String) From {

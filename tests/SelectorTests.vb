@@ -1,4 +1,4 @@
-' Jobs 2 to 5: the doctors of a department or a speciality, the switch to another clinic, and the clipboard.
+' The doctors of a department or a speciality, the switch to another clinic, and the clipboard.
 Public Class SelectorTests
     <Fact>
     Public Sub DepartmentListsItsDoctors()
